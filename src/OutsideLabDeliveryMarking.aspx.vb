@@ -189,6 +189,7 @@ Partial Class LabResult_OutsideLabDeliveryMarking
             Dim PgCode As String = hdnNSCode.Value.Trim().TrimEnd(","c)
             Dim cnd As String = ""
             If PgCode <> "" Then
+                Session("PgCode") = "'" + PgCode.Replace("'", "").Replace(",", "','") + "'"
                 cnd = " AND  a.PG_CODE IN (" & Session("PgCode") & ")"
             End If
             If ptno <> "" Then

@@ -12,6 +12,7 @@ Namespace ASP
 <System.Runtime.CompilerServices.CompilerGlobalScope()>
 Public Class labresult_outsidelabdeliverymarking_aspx
     Inherits Global.LabResult_OutsideLabDeliveryMarking
+    Implements System.Web.SessionState.IRequiresSessionState
 
     ''' <summary>
     ''' Shared across all requests in the application domain; set once by the constructor.
@@ -143,7 +144,7 @@ Public Class labresult_outsidelabdeliverymarking_aspx
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "")
         __ctrl.ID = "Tdlblbatchno"
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 261, True))
+        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 9, True))
         Return __ctrl
     End Function
 
@@ -194,7 +195,7 @@ Public Class labresult_outsidelabdeliverymarking_aspx
         __ctrl.TemplateControl = Me
         __ctrl.ID = "TdlTxtptno"
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(261, 257, True))
+        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(9, 11, True))
         Return __ctrl
     End Function
 
@@ -291,10 +292,10 @@ Public Class labresult_outsidelabdeliverymarking_aspx
     Private Sub __BuildControl__control4(ByVal __ctrl As Control)
         Dim __ctrl1 As CheckBox
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(518, 2381, True))
+        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(20, 236, True))
         __ctrl1 = Me.__BuildControl__control5()
         __parser.AddParsedSubObject(__ctrl1)
-        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2899, 396, True))
+        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(256, 40, True))
     End Sub
 
     <DebuggerNonUserCode()>
@@ -628,7 +629,7 @@ Public Class labresult_outsidelabdeliverymarking_aspx
     <DebuggerNonUserCode()>
     Private Sub __BuildControl__control21(ByVal __ctrl As Control)
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3295, 1235, True))
+        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(296, 136, True))
     End Sub
 
     <DebuggerNonUserCode()>
@@ -807,10 +808,10 @@ Public Class labresult_outsidelabdeliverymarking_aspx
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
         Dim __ctrl2 As HtmlInputHidden = Me.__BuildControlhidStatus()
         __parser.AddParsedSubObject(__ctrl2)
-        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4530, 1523, True))
+        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(432, 117, True))
         Dim __ctrl3 As HtmlInputText = Me.__BuildControltxtFrmDate()
         __parser.AddParsedSubObject(__ctrl3)
-        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6053, 451, True))
+        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(549, 28, True))
         Dim __ctrl4 As HtmlInputText = Me.__BuildControltxtToDate()
         __parser.AddParsedSubObject(__ctrl4)
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            </td>" & vbCrLf & vbCrLf & "                                            "))
@@ -819,7 +820,7 @@ Public Class labresult_outsidelabdeliverymarking_aspx
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
         Dim __ctrl6 As HtmlTableCell = Me.__BuildControlTdTxtbatchno()
         __parser.AddParsedSubObject(__ctrl6)
-        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6504, 511, True))
+        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(577, 22, True))
         Dim __ctrl7 As HtmlInputText = Me.__BuildControltxtBillNo()
         __parser.AddParsedSubObject(__ctrl7)
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            </td>" & vbCrLf & "                                            "))
@@ -831,7 +832,7 @@ Public Class labresult_outsidelabdeliverymarking_aspx
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "                                            " & vbCrLf & "                                            <td style=""width: 15%; text-align: center"">" & vbCrLf & "                                                "))
         Dim __ctrl10 As HtmlInputButton = Me.__BuildControlbtnSearch()
         __parser.AddParsedSubObject(__ctrl10)
-        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7015, 1133, True))
+        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(599, 146, True))
         Dim __ctrl11 As HtmlGenericControl = Me.__BuildControldivNurseStationSel()
         __parser.AddParsedSubObject(__ctrl11)
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                            "))
@@ -846,7 +847,7 @@ Public Class labresult_outsidelabdeliverymarking_aspx
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & vbCrLf & "                    "))
         Dim __ctrl15 As HtmlGenericControl = Me.__BuildControlDivOutsideLabView()
         __parser.AddParsedSubObject(__ctrl15)
-        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8148, 537, True))
+        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(745, 22, True))
         Dim __ctrl16 As HtmlInputButton = Me.__BuildControlbtnSave()
         __parser.AddParsedSubObject(__ctrl16)
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            "))
@@ -905,12 +906,11 @@ Public Class labresult_outsidelabdeliverymarking_aspx
         Dim __ctrl1 As HtmlForm
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
         ' Every markup chunk is a slice of one shared string, read as (offset, length). Each slice
-        ' starts where the one before it ends: 0+261=261, 261+257=518, 518+2381=2899,
-        ' 2899+396=3295, 3295+1235=4530, 4530+1523=6053, 6053+451=6504, 6504+511=7015,
-        ' 7015+1133=8148, 8148+537=8685, and this last one runs 8685+21986=30671. If one length
-        ' changes, every later offset must shift by the same amount, or each later chunk cuts into
-        ' its neighbour. The True argument marks the slice as ASCII-only.
-        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8685, 21986, True))
+        ' starts where the one before it ends: 0+9=9, 9+11=20, 20+236=256, 256+40=296, 296+136=432,
+        ' 432+117=549, 549+28=577, 577+22=599, 599+146=745, 745+22=767, and this last one runs
+        ' 767+3368=4135. If one length changes, every later offset must shift by the same amount, or
+        ' each later chunk cuts into its neighbour. The True argument marks the slice as ASCII-only.
+        __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(767, 3368, True))
         __ctrl1 = Me.__BuildControlDischargeRequest()
         __parser.AddParsedSubObject(__ctrl1)
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf))
