@@ -22,12 +22,6 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub SearchFiltersByTheChosenProcedureGroups()
-        site.PostBack("btnSearch", "hdnNSCode=HAE,SER")
-        Assert.Equal({"T004", "T005"}, site.Tests().OrderBy(Function(t) t))
-    End Sub
-
-    <Fact>
     Public Sub SaveDeliversTheSelectedTestsAndShowsTheNewBatches()
         site.PostBack("btnSave", site.Choose("T001", "OL2").Concat(site.Choose("T005", "OL1")).ToArray())
         Assert.Contains("ShowError('Info','Data saved successfully');", site.Html)

@@ -94,16 +94,19 @@ Public Class Site
         Return Regex.Matches(Html, "\$hdnbmcSlno"" [^>]*value=""([^""]*)""").Select(Function(m) m.Groups(1).Value).ToList()
     End Function
 
+    ''' <summary>The name prefix of the test's row in the list.</summary>
+    Private Function Row(test As String) As String
+        Return Regex.Match(Html, "name=""(RptOutsideList\$ctl\d+)\$hdnbmcSlno"" [^>]*value=""" & test & """").Groups(1).Value
+    End Function
+
     ''' <summary>The fields that select the test and choose its lab, as the browser posts them.</summary>
     Public Function Choose(test As String, lab As String) As String()
-        Dim row As String = Regex.Match(Html, "name=""(RptOutsideList\$ctl\d+)\$hdnbmcSlno"" [^>]*value=""" & test & """").Groups(1).Value
-        Return {row & "$chkSelect=on", row & "$ddlLab=" & lab}
+        Return {Row(test) & "$chkSelect=on", Row(test) & "$ddlLab=" & lab}
     End Function
 
     ''' <summary>The lab preselected for the test.</summary>
     Public Function LabOf(test As String) As String
-        Dim row As String = Regex.Match(Html, "name=""(RptOutsideList\$ctl\d+)\$hdnbmcSlno"" [^>]*value=""" & test & """").Groups(1).Value
-        Return Regex.Match(Html, "name=""" & Regex.Escape(row) & "\$ddlLab"".*?<option selected=""selected"" value=""([^""]*)""", RegexOptions.Singleline).Groups(1).Value
+        Return Regex.Match(Html, "name=""" & Regex.Escape(Row(test)) & "\$ddlLab"".*?<option selected=""selected"" value=""([^""]*)""", RegexOptions.Singleline).Groups(1).Value
     End Function
 
     ''' <summary>The batches listed: batch no and outside lab.</summary>
