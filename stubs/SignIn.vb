@@ -7,6 +7,8 @@ Imports System.Web.SessionState
 Public Class SignInStub
     Implements IHttpHandler, IRequiresSessionState
 
+    Private Shared ReadOnly Fields() As String = {"UserCode", "UserName", "HoCode", "LbCode"}
+
     Public ReadOnly Property IsReusable As Boolean Implements IHttpHandler.IsReusable
         Get
             Return True
@@ -18,7 +20,7 @@ Public Class SignInStub
             "<link rel=""stylesheet"" href=""/javascript/jquery-ui/themes/base/jquery-ui.min.css"" />" &
             "<script src=""/javascript/jquery/jquery.min.js""></script><script src=""/javascript/jquery-ui/jquery-ui.min.js""></script></head><body>"
         If context.Request.HttpMethod = "POST" Then
-            For Each key As String In New String() {"UserCode", "UserName", "HoCode", "LbCode"}
+            For Each key As String In Fields
                 context.Session(key) = context.Request.Form(key)
             Next
             page &= "<input type=""button"" id=""btnOpen"" value=""Outside Lab Delivery Marking"" onclick=""$('#CallingPageDiv').dialog({ title: this.value, width: 1150, height: 650 })" &
@@ -26,7 +28,7 @@ Public Class SignInStub
                 "<div style=""display: none""><iframe id=""CallingPageDiv"" style=""border: 0px""></iframe></div>"
         Else
             page &= "<form method=""post"">"
-            For Each key As String In New String() {"UserCode", "UserName", "HoCode", "LbCode"}
+            For Each key As String In Fields
                 page &= "<p>" & key & " <input type=""text"" name=""" & key & """ /></p>"
             Next
             page &= "<input type=""submit"" value=""Sign in"" /></form>"
