@@ -64,7 +64,7 @@ Public Class BrowserTests
     Public Sub CloseClosesTheDialogOfTheHospitalWindow()
         browser.Click("#btnOpen")
         browser.Driver.SwitchTo().Frame("CallingPageDiv")
-        Call New Support.UI.WebDriverWait(browser.Driver, TimeSpan.FromSeconds(15)).Until(Function(d) d.FindElements(By.Id("btnClose")).Count > 0)
+        browser.WaitFor("document.getElementById('btnClose') != null")
         browser.Click("#btnClose")
         browser.Driver.SwitchTo().DefaultContent()
         browser.WaitFor("$('.ui-dialog').length == 0 && !$('#CallingPageDiv').is(':visible')")
