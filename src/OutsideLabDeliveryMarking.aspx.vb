@@ -374,7 +374,7 @@ Partial Class LabResult_OutsideLabDeliveryMarking
             For Each prcrow As DataRow In dtGrps.Select("", "PGC_DESC")
                 If hdnNSCode.Value <> "" Then
 
-                    If hdnNSCode.Value.Contains(prcrow("PG_CODE").ToString) Then
+                    If hdnNSCode.Value.Replace("'", "").Split(","c).Contains(prcrow("PG_CODE").ToString) Then
                         clsTxt = " class='Active' "
                         chkTxt = " checked='checked' "
                         prc = prc & prcrow("PG_CODE") & ","
